@@ -550,6 +550,7 @@ Public Class frmMain 'My release number, 1.2
         If Len(txtFind.Text) < 2 Then
             txtOutput.AppendText("Search term too short, please check find/replace fields are correct." & vbCrLf & vbCrLf)
             enableButtons()
+            cmdPatch.Enabled = False
             Exit Sub
         End If
         If rdoAutopatchArbitrary.Checked = True Then 'Patch all discovered versions of msmsgs.exe and msnmsgr.exe in the directories listed below
