@@ -35,8 +35,9 @@ Public Class frmMainTests
     Private Function Place(folder As String, name As String, head As Byte(), text As String) As String
         Directory.CreateDirectory(folder)
         made.Add(folder)
-        File.WriteAllBytes(Path.Combine(folder, name), Append(head, text))
-        Return Path.Combine(folder, name)
+        Dim target = Path.Combine(folder, name)
+        File.WriteAllBytes(target, Append(head, text))
+        Return target
     End Function
 
     Private Sub SetField(name As String, value As Object)
