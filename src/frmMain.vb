@@ -10,11 +10,11 @@ Public Class frmMain 'My release number, 1.2
     Dim verWindowsMaj As String = Environment.OSVersion.Version.Major.ToString()
     Dim verWindowsMin As String = Environment.OSVersion.Version.Minor.ToString()
     ''' <summary>
-    ''' Paths from each tab's file dialog. Each stays Nothing until its dialog is first confirmed,
+    ''' Paths from each tab's file dialog. Each stays empty until its dialog is first confirmed,
     ''' and cancelling the dialog keeps the previous list.
     ''' </summary>
-    Dim filenameArrayStandard() As String
-    Dim filenameArrayArbitrary() As String
+    Dim filenameArrayStandard() As String = {}
+    Dim filenameArrayArbitrary() As String = {}
 
     ''' <summary>
     ''' Locks the whole UI while a patch runs, including the developer controls. Callers re-enable

@@ -52,6 +52,20 @@ Public Class frmMainTests
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.lblHide, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Closes the next modal dialog the form opens, as Cancel does.
+    ''' </summary>
+    Private Sub CancelNextDialog()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(open) open IsNot form).ToArray()
+                                       timer.Stop()
+                                       dialog.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
     Private Function Fields() As String()
         Return {form.txtMSNP.Text, form.txtNexus.Text, form.txtPassport.Text, form.txtMsgrConfig.Text}
     End Function
@@ -106,6 +120,10 @@ Public Class frmMainTests
     Public Sub StandardPatchBacksUpAndZeroPadsEverySelectedFile()
         DoubleClickLabel()
         form.rdoLocalhost.Checked = True
+        CancelNextDialog()
+        form.rdoPatchFileStandard.Checked = True
+        form.cmdPatchStandard.PerformClick()
+        Assert.True(form.cmdExit.Enabled)
         Dim files = {Place(temp, "client.exe", program, Servers), Place(temp, "notes.txt", {}, Servers)}
         SetField("filenameArrayStandard", files)
         form.txtFilesStandard.Text = String.Join(vbCrLf, files)
@@ -123,9 +141,11 @@ Public Class frmMainTests
         DoubleClickLabel()
         form.tabFrame.SelectedTab = form.tabArbitrary
         Dim client = Place(temp, "client.exe", {}, "PassportURLs-PassportURLs")
-        SetField("filenameArrayArbitrary", {client})
         form.rdoPatchFileArbitrary.Checked = True
         form.txtFind.Text = "PassportURLs"
+        form.cmdAnyPatch.PerformClick()
+        Assert.True(form.cmdExit.Enabled)
+        SetField("filenameArrayArbitrary", {client})
         form.txtReplace.Text = "ServerListsOfThisMachine"
         Assert.Equal("ServerListsO", form.txtReplace.Text)
         form.cmdAnyPatch.PerformClick()
