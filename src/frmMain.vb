@@ -448,9 +448,9 @@ Public Class frmMain 'My release number, 1.2
                         txtOutput.AppendText("Found version " & (System.Diagnostics.FileVersionInfo.GetVersionInfo(driveClient & filepath & "\msmsgs.exe").FileVersion & " at " & driveClient) & filepath & vbCrLf & vbCrLf)
                         If isSupported(System.Diagnostics.FileVersionInfo.GetVersionInfo(driveClient & filepath & "\msmsgs.exe").FileVersion.ToString()) Or chkPatchAllStandard.Checked Then 'Is this version number known to be compatible with Escargot? If so, patch it.
                             txtOutput.AppendText("Backing up file... ")
-                            ' No check for an existing .bak is made here, unlike cmdPatch_Click.
+                            ' As in cmdPatch_Click, an existing .bak is overwritten only after the prompt.
                             Try
-                                FileCopy(driveClient & filepath & "\msmsgs.exe", driveClient & filepath & "\msmsgs.exe.bak")
+                                If (Not System.IO.File.Exists(driveClient & filepath & "\msmsgs.exe.bak")) OrElse MsgBox("You already have a backup of this file, continuing may overwrite the original version of this file." & vbCrLf & "Are you sure you want to overwrite?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Backup already exists") = MsgBoxResult.Ok Then FileCopy(driveClient & filepath & "\msmsgs.exe", driveClient & filepath & "\msmsgs.exe.bak")
                                 txtOutput.AppendText("Done." & vbCrLf & vbCrLf)
                             Catch ex As UnauthorizedAccessException
                                 txtOutput.AppendText("Failed." & vbCrLf & "Please run Escargot Autopatcher with Administrator privileges." & vbCrLf & vbCrLf)
@@ -480,7 +480,7 @@ Public Class frmMain 'My release number, 1.2
                         If isSupported(System.Diagnostics.FileVersionInfo.GetVersionInfo(driveClient & filepath & "\msnmsgr.exe").FileVersion.ToString()) Or chkPatchAllStandard.Checked Then 'Is this version number known to be compatible with Escargot? If so, patch it.
                             txtOutput.AppendText("Backing up file... ")
                             Try
-                                FileCopy(driveClient & filepath & "\msnmsgr.exe", driveClient & filepath & "\msnmsgr.exe.bak")
+                                If (Not System.IO.File.Exists(driveClient & filepath & "\msnmsgr.exe.bak")) OrElse MsgBox("You already have a backup of this file, continuing may overwrite the original version of this file." & vbCrLf & "Are you sure you want to overwrite?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Backup already exists") = MsgBoxResult.Ok Then FileCopy(driveClient & filepath & "\msnmsgr.exe", driveClient & filepath & "\msnmsgr.exe.bak")
                                 txtOutput.AppendText("Done." & vbCrLf & vbCrLf)
                             Catch ex As UnauthorizedAccessException
                                 txtOutput.AppendText("Failed." & vbCrLf & "Please run Escargot Autopatcher with Administrator privileges." & vbCrLf & vbCrLf)
@@ -514,7 +514,7 @@ Public Class frmMain 'My release number, 1.2
                 txtOutput.AppendText("Backing up file... ")
                 Try
                     ' The backup sits next to the file, named as its full name plus ".bak".
-                    FileCopy(filepath, filepath & ".bak")
+                    If (Not System.IO.File.Exists(filepath & ".bak")) OrElse MsgBox("You already have a backup of this file, continuing may overwrite the original version of this file." & vbCrLf & "Are you sure you want to overwrite?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Backup already exists") = MsgBoxResult.Ok Then FileCopy(filepath, filepath & ".bak")
                     txtOutput.AppendText("Done." & vbCrLf & vbCrLf)
                 Catch ex As UnauthorizedAccessException
                     txtOutput.AppendText("Failed." & vbCrLf & "Please run Escargot Autopatcher with Administrator privileges." & vbCrLf & vbCrLf)
@@ -564,7 +564,7 @@ Public Class frmMain 'My release number, 1.2
                         If isSupported(System.Diagnostics.FileVersionInfo.GetVersionInfo(driveClient & filepath & "\msmsgs.exe").FileVersion.ToString()) Or chkPatchAllArbitrary.Checked Then 'Is this version number known to be compatible with Escargot? If so, patch it.
                             txtOutput.AppendText("Backing up file... ")
                             Try
-                                FileCopy(driveClient & filepath & "\msmsgs.exe", driveClient & filepath & "\msmsgs.exe.bak")
+                                If (Not System.IO.File.Exists(driveClient & filepath & "\msmsgs.exe.bak")) OrElse MsgBox("You already have a backup of this file, continuing may overwrite the original version of this file." & vbCrLf & "Are you sure you want to overwrite?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Backup already exists") = MsgBoxResult.Ok Then FileCopy(driveClient & filepath & "\msmsgs.exe", driveClient & filepath & "\msmsgs.exe.bak")
                                 txtOutput.AppendText("Done." & vbCrLf & vbCrLf)
                             Catch ex As UnauthorizedAccessException
                                 txtOutput.AppendText("Failed." & vbCrLf & "Please run Escargot Autopatcher with Administrator privileges." & vbCrLf & vbCrLf)
@@ -593,7 +593,7 @@ Public Class frmMain 'My release number, 1.2
                         If isSupported(System.Diagnostics.FileVersionInfo.GetVersionInfo(driveClient & filepath & "\msnmsgr.exe").FileVersion.ToString()) Or chkPatchAllArbitrary.Checked Then 'Is this version number known to be compatible with Escargot? If so, patch it.
                             txtOutput.AppendText("Backing up file... ")
                             Try
-                                FileCopy(driveClient & filepath & "\msnmsgr.exe", driveClient & filepath & "\msnmsgr.exe.bak")
+                                If (Not System.IO.File.Exists(driveClient & filepath & "\msnmsgr.exe.bak")) OrElse MsgBox("You already have a backup of this file, continuing may overwrite the original version of this file." & vbCrLf & "Are you sure you want to overwrite?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Backup already exists") = MsgBoxResult.Ok Then FileCopy(driveClient & filepath & "\msnmsgr.exe", driveClient & filepath & "\msnmsgr.exe.bak")
                                 txtOutput.AppendText("Done." & vbCrLf & vbCrLf)
                             Catch ex As UnauthorizedAccessException
                                 txtOutput.AppendText("Failed." & vbCrLf & "Please run Escargot Autopatcher with Administrator privileges." & vbCrLf & vbCrLf)
@@ -621,7 +621,7 @@ Public Class frmMain 'My release number, 1.2
                 'Backup, duh
                 txtOutput.AppendText("Backing up file... ")
                 Try
-                    FileCopy(filepath, filepath & ".bak")
+                    If (Not System.IO.File.Exists(filepath & ".bak")) OrElse MsgBox("You already have a backup of this file, continuing may overwrite the original version of this file." & vbCrLf & "Are you sure you want to overwrite?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Backup already exists") = MsgBoxResult.Ok Then FileCopy(filepath, filepath & ".bak")
                     txtOutput.AppendText("Done." & vbCrLf & vbCrLf)
                 Catch ex As UnauthorizedAccessException
                     txtOutput.AppendText("Failed." & vbCrLf & "Please run Escargot Autopatcher with Administrator privileges." & vbCrLf & vbCrLf)

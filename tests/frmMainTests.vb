@@ -179,6 +179,9 @@ Public Class frmMainTests
         form.chkPatchAllStandard.Checked = True
         form.cmdPatchStandard.PerformClick()
         Assert.Equal(Append(program, Escargot), File.ReadAllBytes(client))
+        CancelNextDialog()
+        form.cmdPatchStandard.PerformClick()
+        Assert.Equal(Append(program, Servers), File.ReadAllBytes(client & ".bak"))
     End Sub
 
     <Fact>
