@@ -226,11 +226,11 @@ Public Class frmMain 'My release number, 1.2
                 If (replaceString IsNot Nothing) Then 'Replace string with new value if specified
                     ' A replacement longer than the match is skipped, since writing it would reach
                     ' past the matched bytes.
-                    If Len(findString) >= Len(replaceString) Then
+                    If stringArray.Length >= tempReplaceArray.Length Then
                         ' ReDim Preserve fills the added slots with zeros. "localhost" (9) written
                         ' over "messenger.hotmail.com" (21) becomes 9 text bytes plus 12 zero
                         ' bytes. An empty replacement turns the whole match into zeros.
-                        ReDim Preserve tempReplaceArray(Len(findString) - 1) 'Get our string the same length as the original
+                        ReDim Preserve tempReplaceArray(stringArray.Length - 1) 'Get our string the same length as the original
                         txtOutput.AppendText(vbCrLf)
                         For j = 0 To (tempReplaceArray.Length) - 1
                             tempFileArray(i + j) = tempReplaceArray(j) 'Replace
@@ -648,8 +648,8 @@ Public Class frmMain 'My release number, 1.2
     End Sub
 
     ''' <summary>
-    ''' Keeps the replace text no longer than the find text in characters, the same limit
-    ''' arrayFindReplace applies.
+    ''' Keeps the replace text no longer than the find text in characters; arrayFindReplace
+    ''' applies the same limit to their UTF-8 bytes.
     ''' </summary>
     Private Sub txtReplace_TextChanged(sender As Object, e As EventArgs) Handles txtReplace.TextChanged 'Limit replace range to size of find text
         If Len(txtReplace.Text) >= Len(txtFind.Text) Then
