@@ -353,7 +353,7 @@ Public Class frmMain 'My release number, 1.2
     Private Sub txtMSNP_TextChanged(sender As Object, e As EventArgs) Handles txtMSNP.TextChanged 'Max character range of find text (screen space)
         If Len(txtMSNP.Text) >= 21 Then
             txtMSNP.Text = Strings.Left(txtMSNP.Text, 21)
-            txtMSNP.SelectionStart = Len(txtMSNP.Text) - 1
+            txtMSNP.SelectionStart = Len(txtMSNP.Text)
         End If
     End Sub
 
@@ -363,7 +363,7 @@ Public Class frmMain 'My release number, 1.2
     Private Sub txtNexus_TextChanged(sender As Object, e As EventArgs) Handles txtNexus.TextChanged 'Max character range of find text (screen space)
         If Len(txtNexus.Text) >= 40 Then
             txtNexus.Text = Strings.Left(txtNexus.Text, 40)
-            txtNexus.SelectionStart = Len(txtNexus.Text) - 1
+            txtNexus.SelectionStart = Len(txtNexus.Text)
         End If
     End Sub
 
@@ -373,7 +373,7 @@ Public Class frmMain 'My release number, 1.2
     Private Sub txtPassport_TextChanged(sender As Object, e As EventArgs) Handles txtPassport.TextChanged 'Max character range of find text (screen space)
         If Len(txtPassport.Text) >= 12 Then
             txtPassport.Text = Strings.Left(txtPassport.Text, 12)
-            txtPassport.SelectionStart = Len(txtPassport.Text) - 1
+            txtPassport.SelectionStart = Len(txtPassport.Text)
         End If
     End Sub
 
@@ -383,7 +383,7 @@ Public Class frmMain 'My release number, 1.2
     Private Sub txtMsgrConfig_TextChanged(sender As Object, e As EventArgs) Handles txtMsgrConfig.TextChanged 'Max character range of find text (screen space)
         If Len(txtMsgrConfig.Text) >= 54 Then
             txtMsgrConfig.Text = Strings.Left(txtMsgrConfig.Text, 54)
-            txtMsgrConfig.SelectionStart = Len(txtMsgrConfig.Text) - 1
+            txtMsgrConfig.SelectionStart = Len(txtMsgrConfig.Text)
         End If
     End Sub
 
