@@ -88,7 +88,7 @@ Public Class frmMain 'My release number, 1.2
         disableButtons()
         ' GetPathRoot keeps the trailing backslash (e.g. "C:\" from "C:\Windows\system32"), so the
         ' relative folders below append directly.
-        Dim driveClient = System.IO.Path.GetPathRoot(Environment.SystemDirectory).ToString() 'This application is only for Windows at the moment, *insert The Old Man's speech from Wall-E here*
+        Dim driveClient = System.IO.Path.GetPathRoot(Environment.SystemDirectory) 'This application is only for Windows at the moment, *insert The Old Man's speech from Wall-E here*
         ' Both the 32- and 64-bit program folders are listed. Each existing folder is checked for
         ' both msmsgs.exe and msnmsgr.exe, so one run can patch up to twelve files.
         Dim filepathArray As Array = {"Program Files\Messenger", "Program Files (x86)\Messenger", "Program Files\MSN Messenger", "Program Files (x86)\MSN Messenger", "Program Files\Windows Live\Messenger", "Program Files (x86)\Windows Live\Messenger"}
@@ -236,7 +236,7 @@ Public Class frmMain 'My release number, 1.2
                             tempFileArray(i + j) = tempReplaceArray(j) 'Replace
                             ' A ClientSize height above 320 means developer mode is open, so the
                             ' hex dump of the written bytes appears only there.
-                            If Me.ClientSize.Height() > 320 Then txtOutput.AppendText(Hex(tempReplaceArray(j)).ToString) 'Just used to debug, prints the hex value of the replaced string
+                            If Me.ClientSize.Height() > 320 Then txtOutput.AppendText(Hex(tempReplaceArray(j))) 'Just used to debug, prints the hex value of the replaced string
                         Next
                     Else
                         txtOutput.AppendText("Invalid patch data, skipping." & vbCrLf)
@@ -390,7 +390,7 @@ Public Class frmMain 'My release number, 1.2
     Private Sub cmdBrowseStandard_Click(sender As Object, e As EventArgs) Handles cmdBrowseStandard.Click
         Dim fileChooser As New OpenFileDialog
         fileChooser.Title = "File to patch"
-        fileChooser.InitialDirectory = System.IO.Path.GetPathRoot(Environment.SystemDirectory).ToString()
+        fileChooser.InitialDirectory = System.IO.Path.GetPathRoot(Environment.SystemDirectory)
         fileChooser.Filter = "EXE files (*.exe)|*.exe|DLL files (*.dll)|*.dll|All files (*.*)|*.*"
         fileChooser.FilterIndex = 1
         fileChooser.Multiselect = True
@@ -419,7 +419,7 @@ Public Class frmMain 'My release number, 1.2
     Private Sub cmdBrowseArbitrary_Click(sender As Object, e As EventArgs) Handles cmdBrowseArbitrary.Click
         Dim fileChooser As New OpenFileDialog
         fileChooser.Title = "File to patch"
-        fileChooser.InitialDirectory = System.IO.Path.GetPathRoot(Environment.SystemDirectory).ToString()
+        fileChooser.InitialDirectory = System.IO.Path.GetPathRoot(Environment.SystemDirectory)
         fileChooser.Filter = "EXE files (*.exe)|*.exe|DLL files (*.dll)|*.dll|All files (*.*)|*.*"
         fileChooser.FilterIndex = 1
         fileChooser.Multiselect = True
@@ -440,7 +440,7 @@ Public Class frmMain 'My release number, 1.2
         ' a pass over every chosen file, using the four server replacements from the standard tab.
         disableButtons()
         If rdoAutopatchStandard.Checked = True Then 'Patch all discovered versions of msmsgs.exe and msnmsgr.exe in the directories listed below
-            Dim driveClient = System.IO.Path.GetPathRoot(Environment.SystemDirectory).ToString() 'This application is only for Windows at the moment, *insert The Old Man's speech from Wall-E here*
+            Dim driveClient = System.IO.Path.GetPathRoot(Environment.SystemDirectory) 'This application is only for Windows at the moment, *insert The Old Man's speech from Wall-E here*
             Dim filepathArray As Array = {"Program Files\Messenger", "Program Files (x86)\Messenger", "Program Files\MSN Messenger", "Program Files (x86)\MSN Messenger", "Program Files\Windows Live\Messenger", "Program Files (x86)\Windows Live\Messenger"}
             For Each filepath In filepathArray
                 If System.IO.Directory.Exists(driveClient & filepath) Then
@@ -554,7 +554,7 @@ Public Class frmMain 'My release number, 1.2
             Exit Sub
         End If
         If rdoAutopatchArbitrary.Checked = True Then 'Patch all discovered versions of msmsgs.exe and msnmsgr.exe in the directories listed below
-            Dim driveClient = System.IO.Path.GetPathRoot(Environment.SystemDirectory).ToString() 'This application is only for Windows at the moment, *insert The Old Man's speech from Wall-E here*
+            Dim driveClient = System.IO.Path.GetPathRoot(Environment.SystemDirectory) 'This application is only for Windows at the moment, *insert The Old Man's speech from Wall-E here*
             Dim filepathArray As Array = {"Program Files\Messenger", "Program Files (x86)\Messenger", "Program Files\MSN Messenger", "Program Files (x86)\MSN Messenger", "Program Files\Windows Live\Messenger", "Program Files (x86)\Windows Live\Messenger"}
             For Each filepath In filepathArray
                 If System.IO.Directory.Exists(driveClient & filepath) Then
