@@ -203,13 +203,11 @@ Public Class frmMain 'My release number, 1.2
     ''' </summary>
     Private Function arrayFindReplace(fileArray As Array, findString As String, Optional replaceString As String = Nothing)
         'Variable initiation, mostly
-        Dim tempFileArray(-1) As Byte
+        Dim tempFileArray As Byte() = fileArray
         Dim found As Boolean = False
-        Dim stringArray(-1) As Byte
         Dim utf8String As New System.Text.UTF8Encoding
+        Dim stringArray As Byte() = utf8String.GetBytes(findString)
         Dim tempReplaceArray As Byte() = utf8String.GetBytes(replaceString)
-        tempFileArray = fileArray
-        stringArray = utf8String.GetBytes(findString)
         ' The last start index is the one where the whole pattern still fits. For a 100-byte file
         ' and the 12-byte "PassportURLs", i runs from 0 to 88, and 88 + 11 = 99 is the last byte.
         ' After a replacement, scanning resumes at i + 1 on the bytes just written.
@@ -399,7 +397,6 @@ Public Class frmMain 'My release number, 1.2
         If fileChooser.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' The list is cleared only after OK, so cancelling keeps the previous selection.
             txtFilesStandard.Text = ""
-            ReDim filenameArrayStandard(fileChooser.FileNames.Length)
             filenameArrayStandard = fileChooser.FileNames
             For Each file In filenameArrayStandard
                 txtFilesStandard.Text &= file & vbCrLf
@@ -426,7 +423,6 @@ Public Class frmMain 'My release number, 1.2
         fileChooser.RestoreDirectory = True
         If fileChooser.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             txtFilesArbitrary.Text = ""
-            ReDim filenameArrayArbitrary(fileChooser.FileNames.Length)
             filenameArrayArbitrary = fileChooser.FileNames
             For Each file In filenameArrayArbitrary
                 txtFilesArbitrary.Text &= file & vbCrLf
