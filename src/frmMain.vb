@@ -205,9 +205,9 @@ Public Class frmMain 'My release number, 1.2
         'Variable initiation, mostly
         Dim tempFileArray As Byte() = fileArray
         Dim found As Boolean = False
-        Dim utf8String As New System.Text.UTF8Encoding
-        Dim stringArray As Byte() = utf8String.GetBytes(findString)
-        Dim tempReplaceArray As Byte() = utf8String.GetBytes(replaceString)
+        Dim utf8Encoding As New System.Text.UTF8Encoding
+        Dim stringArray As Byte() = utf8Encoding.GetBytes(findString)
+        Dim tempReplaceArray As Byte() = utf8Encoding.GetBytes(replaceString)
         ' The last start index is the one where the whole pattern still fits. For a 100-byte file
         ' and the 12-byte "PassportURLs", i runs from 0 to 88, and 88 + 11 = 99 is the last byte.
         ' After a replacement, scanning resumes at i + 1 on the bytes just written.
@@ -401,13 +401,13 @@ Public Class frmMain 'My release number, 1.2
             For Each file In filenameArrayStandard
                 txtFilesStandard.Text &= file & vbCrLf
             Next
-            ' The list text is filled first, so rdoPatchFile_CheckedChanged sees it non-empty and
-            ' does not reopen this dialog.
+            ' The list text is filled first, so rdoPatchFileStandard_CheckedChanged sees it non-empty
+            ' and does not reopen this dialog.
             rdoPatchFileStandard.Checked = True
         End If
     End Sub
 
-    Private Sub rdoPatchFile_CheckedChanged(sender As Object, e As EventArgs) Handles rdoPatchFileStandard.CheckedChanged
+    Private Sub rdoPatchFileStandard_CheckedChanged(sender As Object, e As EventArgs) Handles rdoPatchFileStandard.CheckedChanged
         ' Choosing "selected files" with nothing picked opens the dialog straight away. Only the
         ' standard tab has this handler.
         If rdoPatchFileStandard.Checked = True And txtFilesStandard.Text = "" Then cmdBrowseStandard_Click(sender, e)
